@@ -217,6 +217,8 @@ Partial Public Class Form1
             ig.DrawLine(tmp_Pen, tmp_Pt1.X, tmp_Pt1.Y, tmp_Pt2.X, tmp_Pt2.Y)
             Application.DoEvents()
         Next
+        tmp_Pen.Dispose()
+        ig.Dispose()
         bProcess = False
 
     End Sub
