@@ -90,34 +90,34 @@ Partial Public Class Form1
     End Sub
 
     Private Sub cbxInput_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbxInput.SelectedIndexChanged
-        Dim tmp_Int As Single
+        Dim tmp_Up As Single
         Dim tmp_Dn As Single
         wCfgCode = cbxInput.SelectedIndex
         If cbxJump20V.SelectedIndex = 0 Then
             If cbxBiUni.SelectedIndex = 0 Then
                 ' Full scale halves with each gain index. For example, 10V jumper, bipolar, index
                 ' 2 gives 5 / 4 = 1.25, which matches "-1.25~1.25".
-                tmp_Int = 10 / (2 ^ cbxInput.SelectedIndex)
+                tmp_Up = 10 / (2 ^ cbxInput.SelectedIndex)
             Else
-                tmp_Int = 5 / (2 ^ cbxInput.SelectedIndex)
+                tmp_Up = 5 / (2 ^ cbxInput.SelectedIndex)
             End If
         Else
             If cbxBiUni.SelectedIndex = 0 Then
-                tmp_Int = 20 / (2 ^ cbxInput.SelectedIndex)
+                tmp_Up = 20 / (2 ^ cbxInput.SelectedIndex)
                 ' The 20V unipolar setting has only the "No Use" entry, so the top is 0.
-                If cbxInput.SelectedIndex = 0 Then tmp_Int = 0
+                If cbxInput.SelectedIndex = 0 Then tmp_Up = 0
             Else
-                tmp_Int = 10 / (2 ^ cbxInput.SelectedIndex)
+                tmp_Up = 10 / (2 ^ cbxInput.SelectedIndex)
             End If
         End If
 
         If cbxBiUni.SelectedIndex = 0 Then
             tmp_Dn = 0
         Else
-            tmp_Dn = tmp_Int * (-1)
+            tmp_Dn = tmp_Up * (-1)
         End If
 
-        lblYup.Text = tmp_Int
+        lblYup.Text = tmp_Up
         lblYdown.Text = tmp_Dn
     End Sub
 
