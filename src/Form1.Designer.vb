@@ -19,12 +19,12 @@ Partial Class Form1
     Friend WithEvents lblTotal As System.Windows.Forms.Label
     Friend WithEvents lblADF As System.Windows.Forms.Label
     Friend WithEvents tbxADF As System.Windows.Forms.TextBox
-    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents lblChannel As System.Windows.Forms.Label
     Friend WithEvents lblInputRange As System.Windows.Forms.Label
     Friend WithEvents btnActive As System.Windows.Forms.Button
     Friend WithEvents btnExit As System.Windows.Forms.Button
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblADH As System.Windows.Forms.Label
     Friend WithEvents tbxADH As System.Windows.Forms.TextBox
 
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -52,11 +52,11 @@ Partial Class Form1
         Me.nudActive = New System.Windows.Forms.NumericUpDown()
         Me.tbxTotal = New System.Windows.Forms.TextBox()
         Me.GroupBox3 = New System.Windows.Forms.GroupBox()
-        Me.Label1 = New System.Windows.Forms.Label()
+        Me.lblADH = New System.Windows.Forms.Label()
         Me.tbxADH = New System.Windows.Forms.TextBox()
         Me.lblADF = New System.Windows.Forms.Label()
         Me.tbxADF = New System.Windows.Forms.TextBox()
-        Me.Label8 = New System.Windows.Forms.Label()
+        Me.lblChannel = New System.Windows.Forms.Label()
         Me.cbxChannel = New System.Windows.Forms.ComboBox()
         Me.lblInputRange = New System.Windows.Forms.Label()
         Me.cbxInput = New System.Windows.Forms.ComboBox()
@@ -176,11 +176,11 @@ Partial Class Form1
         'GroupBox3
         '
         Me.GroupBox3.BackColor = System.Drawing.Color.Magenta
-        Me.GroupBox3.Controls.Add(Me.Label1)
+        Me.GroupBox3.Controls.Add(Me.lblADH)
         Me.GroupBox3.Controls.Add(Me.tbxADH)
         Me.GroupBox3.Controls.Add(Me.lblADF)
         Me.GroupBox3.Controls.Add(Me.tbxADF)
-        Me.GroupBox3.Controls.Add(Me.Label8)
+        Me.GroupBox3.Controls.Add(Me.lblChannel)
         Me.GroupBox3.Controls.Add(Me.cbxChannel)
         Me.GroupBox3.Controls.Add(Me.lblInputRange)
         Me.GroupBox3.Controls.Add(Me.cbxInput)
@@ -191,14 +191,14 @@ Partial Class Form1
         Me.GroupBox3.TabStop = False
         Me.GroupBox3.Text = "Software Setting"
         '
-        'Label1
+        'lblADH
         '
-        Me.Label1.AutoSize = True
-        Me.Label1.Location = New System.Drawing.Point(10, 106)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(43, 12)
-        Me.Label1.TabIndex = 12
-        Me.Label1.Text = "AD Hex"
+        Me.lblADH.AutoSize = True
+        Me.lblADH.Location = New System.Drawing.Point(10, 106)
+        Me.lblADH.Name = "lblADH"
+        Me.lblADH.Size = New System.Drawing.Size(43, 12)
+        Me.lblADH.TabIndex = 12
+        Me.lblADH.Text = "AD Hex"
         '
         'tbxADH
         '
@@ -225,14 +225,14 @@ Partial Class Form1
         Me.tbxADF.Size = New System.Drawing.Size(82, 22)
         Me.tbxADF.TabIndex = 5
         '
-        'Label8
+        'lblChannel
         '
-        Me.Label8.AutoSize = True
-        Me.Label8.Location = New System.Drawing.Point(10, 50)
-        Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(76, 12)
-        Me.Label8.TabIndex = 9
-        Me.Label8.Text = "Channel(0~31)"
+        Me.lblChannel.AutoSize = True
+        Me.lblChannel.Location = New System.Drawing.Point(10, 50)
+        Me.lblChannel.Name = "lblChannel"
+        Me.lblChannel.Size = New System.Drawing.Size(76, 12)
+        Me.lblChannel.TabIndex = 9
+        Me.lblChannel.Text = "Channel(0~31)"
         '
         'cbxChannel
         '
