@@ -238,7 +238,7 @@ Partial Public Class Form1
             Exit Sub
         End If
         ' Every later card call uses the base address fetched here for the chosen board.
-        RetCode = PISO813.PISO813_GetConfigAddressSpace(Val(nudActive.Value), wAddrBase, wIrqNo, wSubVendor, wSubDevice, wSubAux, wSlotBus, wSlotDevice)
+        RetCode = PISO813.PISO813_GetConfigAddressSpace(nudActive.Value, wAddrBase, wIrqNo, wSubVendor, wSubDevice, wSubAux, wSlotBus, wSlotDevice)
         If RetCode <> 0 Then
             MsgBox("Get Config Address Space Error!!")
             Exit Sub
